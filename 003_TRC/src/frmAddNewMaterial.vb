@@ -141,7 +141,7 @@ Public Class frmAddNewMaterial
 
             ' The resistivity text has already passed IsNumeric. CType converts it by the current
             ' culture, so "1.7e-8" becomes 1.7E-08.
-            loNewMaterial = New TRCEngine.CMaterial(txtMaterialName.Text.ToString, CType(txtMaterialResistivity.Text.ToString, Single), loBmp, lstrImageFileName, TRCEngine.mConstants.eMATERIALTYPE.FIXED_PIECE, 0, 0, 0, 0)
+            loNewMaterial = New TRCEngine.CMaterial(txtMaterialName.Text.ToString, CType(txtMaterialResistivity.Text.ToString, Single), loBmp, lstrImageFileName, TRCEngine.mConstants.eMATERIALTYPE.USER_DEFINED, 0, 0, 0, 0)
             ' The material goes straight into the engine's own collection, so it takes effect on
             ' Add, not when the dialog closes.
             _trcEngineRef.MaterialCollection.Add(loNewMaterial)

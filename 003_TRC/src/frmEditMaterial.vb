@@ -47,7 +47,7 @@ Public Class frmEditMaterial
 
         ' Predefined materials are matched by their localized name to one of the first seven
         ' pictures. A name matching none of them leaves the index at 0.
-        If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.MATERIALTYPE_PREDEFINED Then
+        If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.DEFAULT_MATERIAL Then
             Me.txtMaterialName.Enabled = False
             Select Case Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialName
                 Case Me._locStringResource.GetString("_STR_MATERIAL_ALUMINIUM")
@@ -82,7 +82,7 @@ Public Class frmEditMaterial
     ''' </summary>
     Private Sub DisplayImage()
         Me.PictureBox_MaterialImages.Image = CType(Me._GenericMaterialImagesList.Item(Me._intCurrentImageIndex), Image)
-        If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.MATERIALTYPE_PREDEFINED Then
+        If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.DEFAULT_MATERIAL Then
             Me.btnLeftArrow.Enabled = False
             Me.btnRightArrow.Enabled = False
             Me.btnLeftArrow.Visible = False
@@ -126,6 +126,10 @@ Public Class frmEditMaterial
 
     End Function
 
+    Private Sub txtMaterialResistivity_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMaterialResistivity.KeyPress
+        e.Handled = Me.TrapKey_Resistivity(CStr(AscW(e.KeyChar)))
+    End Sub
+
     ''' <summary>
     ''' Returns False only for non-numeric resistivity. An empty name is replaced with the localized
     ''' unknown name even when the check fails.
@@ -153,7 +157,7 @@ Public Class frmEditMaterial
             ' seven significant digits survive.
             Me._trcEngineRef.MaterialCollection(Me._intMaterialIndex).Resistivity = CSng(Me.txtMaterialResistivity.Text.ToString)
             ' Only generic materials get their name and picture written back.
-            If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.MATERIALTYPE_GENERIC Then
+            If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.USER_DEFINED Then
                 Me._trcEngineRef.MaterialCollection(Me._intMaterialIndex).MaterialName = Me.txtMaterialName.Text
                 Dim a_imgMaterialImage As Bitmap = Nothing
 

@@ -153,16 +153,16 @@ Public Class frmMain
                         Case "MILS"
                             ' Checking a unit button raises its CheckedChanged handler, which
                             ' converts the stored values and changes the engine units.
-                            SetUnitsRadioButtons(mConstants.eUNITS.eMIL)
+                            SetUnitsRadioButtons(mConstants.eUNITS.Thou_Mils)
 
                         Case "INCHES"
-                            SetUnitsRadioButtons(mConstants.eUNITS.eINCH)
+                            SetUnitsRadioButtons(mConstants.eUNITS.Inch)
 
                         Case "MICRONS"
-                            SetUnitsRadioButtons(mConstants.eUNITS.eMICRON)
+                            SetUnitsRadioButtons(mConstants.eUNITS.Micron)
 
                         Case "MILLIMETRES"
-                            SetUnitsRadioButtons(mConstants.eUNITS.eMILLIMETRE)
+                            SetUnitsRadioButtons(mConstants.eUNITS.Millimetre)
 
                     End Select
 
@@ -191,13 +191,13 @@ Public Class frmMain
             ' In global entry every material receives the same values. In local entry only the
             ' first material whose name matches the selected one does.
             For intMaterial As Integer = 0 To _trcEngine.MaterialCollection.Count - 1
-                If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eGLOBAL_ENTRY Then
+                If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS Then
                     _trcEngine.MaterialCollection(intMaterial).W1 = strW1
                     _trcEngine.MaterialCollection(intMaterial).W2 = strW2
                     _trcEngine.MaterialCollection(intMaterial).T1 = strT1
                     _trcEngine.MaterialCollection(intMaterial).Length = strLL
 
-                ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eLOCAL_ENTRY Then
+                ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                     ' Save parameters from appropriate temporary memory to the current material field
                     '---------------------------------------------------------------------------------
                     If strMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName.ToString Then
@@ -232,16 +232,16 @@ Public Class frmMain
 
         Select Case pstrUnits
             Case "MILS"
-                SetUnitsRadioButtons(mConstants.eUNITS.eMIL)
+                SetUnitsRadioButtons(mConstants.eUNITS.Thou_Mils)
 
             Case "INCHES"
-                SetUnitsRadioButtons(mConstants.eUNITS.eINCH)
+                SetUnitsRadioButtons(mConstants.eUNITS.Inch)
 
             Case "MICRONS"
-                SetUnitsRadioButtons(mConstants.eUNITS.eMICRON)
+                SetUnitsRadioButtons(mConstants.eUNITS.Micron)
 
             Case "MILLIMETRES"
-                SetUnitsRadioButtons(mConstants.eUNITS.eMILLIMETRE)
+                SetUnitsRadioButtons(mConstants.eUNITS.Millimetre)
 
         End Select
 
@@ -249,13 +249,13 @@ Public Class frmMain
         intMaterialIndex = _trcEngine.GetMaterialIndex_ByMaterialname(strMaterial)
 
         For intMaterialIndex = 0 To _trcEngine.MaterialCollection.Count - 1
-            If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eGLOBAL_ENTRY Then
+            If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS Then
                 _trcEngine.MaterialCollection(intMaterialIndex).W1 = pstrW1
                 _trcEngine.MaterialCollection(intMaterialIndex).W2 = pstrW2
                 _trcEngine.MaterialCollection(intMaterialIndex).T1 = pstrT1
                 _trcEngine.MaterialCollection(intMaterialIndex).Length = pstrLL
 
-            ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eLOCAL_ENTRY Then
+            ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                 ' Save parameters from appropriate temporary memory to the current material field
                 '---------------------------------------------------------------------------------
                 If strMaterial = _trcEngine.MaterialCollection(intMaterialIndex).MaterialName.ToString Then
@@ -282,10 +282,10 @@ Public Class frmMain
         UncheckAll_ParameterEntry_MenuItems()
 
         Select Case _trcEngine.ParameterEntry
-            Case mConstants.ePARAM_ENTRY.eGLOBAL_ENTRY
+            Case mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS
                 MenuItem_ParameterEntry_Global.Checked = True
 
-            Case mConstants.ePARAM_ENTRY.eLOCAL_ENTRY
+            Case mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL
                 MenuItem_ParameterEntry_Local.Checked = True
 
         End Select
@@ -299,38 +299,38 @@ Public Class frmMain
         UncheckAll_DecimalPlaces_MenuItems()
 
         Select Case _trcEngine.NumberAccuracy
-            Case mConstants.eACCURACY.e1_DECIMAL_PLACE
+            Case mConstants.eACCURACY.ONE_DEC_PLACES
                 MenuItem_1_DecimalPlaces.Checked = True
 
-            Case mConstants.eACCURACY.e2_DECIMAL_PLACES
+            Case mConstants.eACCURACY.TWO_DEC_PLACES
                 MenuItem_2_DecimalPlaces.Checked = True
 
-            Case mConstants.eACCURACY.e3_DECIMAL_PLACES
+            Case mConstants.eACCURACY.THREE_DEC_PLACES
                 MenuItem_3_DecimalPlaces.Checked = True
 
-            Case mConstants.eACCURACY.e4_DECIMAL_PLACES
+            Case mConstants.eACCURACY.FOUR_DEC_PLACES
                 MenuItem_4_DecimalPlaces.Checked = True
 
-            Case mConstants.eACCURACY.e5_DECIMAL_PLACES
+            Case mConstants.eACCURACY.FIVE_DEC_PLACES
                 MenuItem_5_DecimalPlaces.Checked = True
 
-            Case mConstants.eACCURACY.e6_DECIMAL_PLACES
+            Case mConstants.eACCURACY.SIX_DEC_PLACES
                 MenuItem_6_DecimalPlaces.Checked = True
 
         End Select
     End Sub
     Private Sub SetUnitsRadioButtons(ByVal eu As mConstants.eUNITS)
         Select Case eu
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 RadioButton_Unit_Thou.Checked = True
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 RadioButton_Unit_Inch.Checked = True
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 RadioButton_Unit_Micron.Checked = True
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 RadioButton_Unit_Millimetre.Checked = True
 
         End Select
@@ -409,13 +409,13 @@ Public Class frmMain
         intMaterialIndex = _trcEngine.GetMaterialIndex_ByMaterialname(strSelectedMaterial)
 
         For intMaterial As Integer = 0 To _trcEngine.MaterialCollection.Count - 1
-            If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eGLOBAL_ENTRY Then
+            If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS Then
                 _trcEngine.MaterialCollection(intMaterial).W1 = txtW1.Text
                 _trcEngine.MaterialCollection(intMaterial).W2 = txtW2.Text
                 _trcEngine.MaterialCollection(intMaterial).T1 = txtT1.Text
                 _trcEngine.MaterialCollection(intMaterial).Length = txtLength.Text
 
-            ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eLOCAL_ENTRY Then
+            ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                 ' Save parameters from appropriate temporary memory to the current material field
                 '---------------------------------------------------------------------------------
                 If strSelectedMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName.ToString Then
@@ -541,7 +541,7 @@ Public Class frmMain
     End Sub
     Private Sub RadioButton_Unit_Thou_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Unit_Thou.CheckedChanged
         Dim euCurrent As mConstants.eUNITS = _trcEngine.Units
-        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.eMIL
+        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.Thou_Mils
 
         ' Order matters in all four unit handlers. The text boxes are stored while still in the
         ' old unit, then converted, then Units is switched, then the trackbar maxima are rebuilt
@@ -556,7 +556,7 @@ Public Class frmMain
 
     Private Sub RadioButton_Unit_Inch_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Unit_Inch.CheckedChanged
         Dim euCurrent As mConstants.eUNITS = _trcEngine.Units
-        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.eINCH
+        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.Inch
 
         StoreParameterValues_FromTextBoxes()
         _trcEngine.ConvertUnits(euCurrent, euNew)
@@ -567,7 +567,7 @@ Public Class frmMain
 
     Private Sub RadioButton_Unit_Micron_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Unit_Micron.CheckedChanged
         Dim euCurrent As mConstants.eUNITS = _trcEngine.Units
-        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.eMICRON
+        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.Micron
 
         StoreParameterValues_FromTextBoxes()
         _trcEngine.ConvertUnits(euCurrent, euNew)
@@ -578,7 +578,7 @@ Public Class frmMain
 
     Private Sub RadioButton_Unit_Millimetre_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Unit_Millimetre.CheckedChanged
         Dim euCurrent As mConstants.eUNITS = _trcEngine.Units
-        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.eMILLIMETRE
+        Dim euNew As mConstants.eUNITS = mConstants.eUNITS.Millimetre
 
         StoreParameterValues_FromTextBoxes()
         _trcEngine.ConvertUnits(euCurrent, euNew)
@@ -677,42 +677,42 @@ Public Class frmMain
     Private Sub MenuItem_1_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_1_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_1_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e1_DECIMAL_PLACE
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.ONE_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
     Private Sub MenuItem_2_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_2_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_2_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e2_DECIMAL_PLACES
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.TWO_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
     Private Sub MenuItem_3_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_3_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_3_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e3_DECIMAL_PLACES
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.THREE_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
     Private Sub MenuItem_4_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_4_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_4_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e4_DECIMAL_PLACES
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.FOUR_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
     Private Sub MenuItem_5_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_5_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_5_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e5_DECIMAL_PLACES
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.FIVE_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
     Private Sub MenuItem_6_DecimalPlaces_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_6_DecimalPlaces.Click
         UncheckAll_DecimalPlaces_MenuItems()
         MenuItem_6_DecimalPlaces.Checked = True
-        _trcEngine.NumberAccuracy = mConstants.eACCURACY.e6_DECIMAL_PLACES
+        _trcEngine.NumberAccuracy = mConstants.eACCURACY.SIX_DEC_PLACES
         ApplyNumberAccuracyToParameterFields()
         CalculateResistance()
     End Sub
@@ -723,12 +723,12 @@ Public Class frmMain
     Private Sub MenuItem_ParameterEntry_Global_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_ParameterEntry_Global.Click
         UncheckAll_ParameterEntry_MenuItems()
         MenuItem_ParameterEntry_Global.Checked = True
-        _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eGLOBAL_ENTRY
+        _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS
     End Sub
     Private Sub MenuItem_ParameterEntry_Local_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_ParameterEntry_Local.Click
         UncheckAll_ParameterEntry_MenuItems()
         MenuItem_ParameterEntry_Local.Checked = True
-        _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.eLOCAL_ENTRY
+        _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL
     End Sub
     Private Sub MenuItem_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_About.Click
         Dim frm As New frmAbout
@@ -772,19 +772,19 @@ Public Class frmMain
         Dim sngTickValue As Single
 
         Select Case _trcEngine.Units
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 sngInUnitsMultiplier = 1000
                 sngTickValue = _sngMAX_TRACKBAR_MIL_TICK_VALUE
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 sngInUnitsMultiplier = 1
                 sngTickValue = _sngMAX_TRACKBAR_INCH_TICK_VALUE
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 sngInUnitsMultiplier = 25400
                 sngTickValue = _sngMAX_TRACKBAR_MICRON_TICK_VALUE
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 sngInUnitsMultiplier = 25.4
                 sngTickValue = _sngMAX_TRACKBAR_MILLIMETRE_TICK_VALUE
 
@@ -803,19 +803,19 @@ Public Class frmMain
         Dim sngTickValue As Single
 
         Select Case _trcEngine.Units
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 sngInUnitsMultiplier = 1000
                 sngTickValue = _sngMAX_TRACKBAR_MIL_TICK_VALUE
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 sngInUnitsMultiplier = 1
                 sngTickValue = _sngMAX_TRACKBAR_INCH_TICK_VALUE
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 sngInUnitsMultiplier = 25400
                 sngTickValue = _sngMAX_TRACKBAR_MICRON_TICK_VALUE
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 sngInUnitsMultiplier = 25.4
                 sngTickValue = _sngMAX_TRACKBAR_MILLIMETRE_TICK_VALUE
 
@@ -832,19 +832,19 @@ Public Class frmMain
         Dim sngTickValue As Single
 
         Select Case _trcEngine.Units
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 sngInUnitsMultiplier = 1000
                 sngTickValue = _sngMAX_TRACKBAR_MIL_TICK_VALUE
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 sngInUnitsMultiplier = 1
                 sngTickValue = _sngMAX_TRACKBAR_INCH_TICK_VALUE
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 sngInUnitsMultiplier = 25400
                 sngTickValue = _sngMAX_TRACKBAR_MICRON_TICK_VALUE
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 sngInUnitsMultiplier = 25.4
                 sngTickValue = _sngMAX_TRACKBAR_MILLIMETRE_TICK_VALUE
 
@@ -861,19 +861,19 @@ Public Class frmMain
         Dim sngTickValue As Single
 
         Select Case _trcEngine.Units
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 sngInUnitsMultiplier = 1000
                 sngTickValue = _sngMAX_TRACKBAR_MIL_TICK_VALUE
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 sngInUnitsMultiplier = 1
                 sngTickValue = _sngMAX_TRACKBAR_INCH_TICK_VALUE
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 sngInUnitsMultiplier = 25400
                 sngTickValue = _sngMAX_TRACKBAR_MICRON_TICK_VALUE
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 sngInUnitsMultiplier = 25.4
                 sngTickValue = _sngMAX_TRACKBAR_MILLIMETRE_TICK_VALUE
 
@@ -944,16 +944,16 @@ Public Class frmMain
         Dim sngTickValue As Single
 
         Select Case _trcEngine.Units
-            Case mConstants.eUNITS.eMIL
+            Case mConstants.eUNITS.Thou_Mils
                 sngTickValue = _sngMAX_TRACKBAR_MIL_TICK_VALUE
 
-            Case mConstants.eUNITS.eINCH
+            Case mConstants.eUNITS.Inch
                 sngTickValue = _sngMAX_TRACKBAR_INCH_TICK_VALUE
 
-            Case mConstants.eUNITS.eMICRON
+            Case mConstants.eUNITS.Micron
                 sngTickValue = _sngMAX_TRACKBAR_MICRON_TICK_VALUE
 
-            Case mConstants.eUNITS.eMILLIMETRE
+            Case mConstants.eUNITS.Millimetre
                 sngTickValue = _sngMAX_TRACKBAR_MILLIMETRE_TICK_VALUE
 
         End Select
