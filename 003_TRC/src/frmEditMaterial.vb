@@ -189,6 +189,7 @@ Public Class frmEditMaterial
                 End Select
 
                 Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImage = a_imgMaterialImage
+                Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImageName = "generic" & (Me._intCurrentImageIndex + 1).ToString("00") & ".png"
             End If
 
             Me.Close()

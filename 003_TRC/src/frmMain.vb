@@ -99,11 +99,11 @@ Public Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Save the default materials config file
         ' --------------------------------------
-        If _trcEngine.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/Examplecorp/TRC/") = False Then
-            _trcEngine.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/Examplecorp/TRC/")
+        If _trcEngine.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ExampleVendor\TRC\") = False Then
+            _trcEngine.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ExampleVendor\TRC\")
         End If
 
-        _trcEngine.SaveMaterialsData(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/Examplecorp/TRC/trcconfig.cfg")
+        _trcEngine.SaveMaterialsData(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ExampleVendor\TRC\trcconfig.cfg")
 
     End Sub
     ''' <summary>
