@@ -112,8 +112,16 @@ Public Class MaterialsEditorTests
                      End Using
                      Assert.Equal(8, Rows(grid).Count)
 
-                     SelectRow(grid, "Brass")
-                     MenuItem(Find(Of DataGridView)(grid, "DataGridView_Materials"), "MenuItem_DeleteMaterial").PerformClick()
+                     ' A right-click outside the rows disables the menu; on a row it selects the row for the menu.
+                     Dim view As DataGridView = Find(Of DataGridView)(grid, "DataGridView_Materials")
+                     Raise(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, view.Width - 5, view.Height - 5, 0))
+                     Assert.False(view.ContextMenuStrip.Enabled)
+                     Dim brass As Integer = view.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "Brass").Index
+                     Dim cell As Rectangle = view.GetCellDisplayRectangle(0, brass, False)
+                     Raise(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, cell.X + 5, cell.Y + 5, 0))
+                     Assert.True(view.ContextMenuStrip.Enabled)
+                     Assert.True(view.Rows(brass).Selected)
+                     MenuItem(view, "MenuItem_DeleteMaterial").PerformClick()
                      Assert.DoesNotContain(Rows(grid), Function(r) r.StartsWith("Brass"))
                      Assert.Equal(7, Rows(grid).Count)
                  End Sub)

@@ -3,5 +3,5 @@
 ''' materials grid.
 ''' </summary>
 Public Class CMaterial_Collection
-    Inherits List(Of CMaterial)
+    Inherits System.ComponentModel.BindingList(Of CMaterial)
 End Class
