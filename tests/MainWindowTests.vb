@@ -42,6 +42,7 @@ Public Class MainWindowTests
         WhenOpen(Of TRC.frmSplashScreen)(Sub(splash) splashSeen = True)
         Dim started As Date = Date.Now
         Dim main As TRC.frmMain = StartMain("SPLASH", "INCHES", "0.01", "0.01", "0.0014", "6")
+        ThrowDialogFailure()
         Try
             Assert.True(splashSeen)
             Assert.True(Date.Now - started > TimeSpan.FromSeconds(1))

@@ -40,7 +40,10 @@ Public Class MaterialsEditorTests
                                                    Application.DoEvents()
                                                    messages.AddRange(boxes.Texts)
                                                End Using
-                                               messages.AddRange(Application.OpenForms.OfType(Of TRC.frmFadeMsgBox)().Except(notesBefore).Select(Function(f) Find(Of Label)(f, "Label1").Text))
+                                               For Each note As TRC.frmFadeMsgBox In Application.OpenForms.OfType(Of TRC.frmFadeMsgBox)().Except(notesBefore).ToList()
+                                                   messages.Add(Find(Of Label)(note, "Label1").Text)
+                                                   Raise(Find(Of Label)(note, "Label1"), "OnClick", EventArgs.Empty)
+                                               Next
                                                dialog.Close()
                                            End Sub)
         Find(Of Button)(grid, "Button_Add_Material").PerformClick()

@@ -13,6 +13,7 @@ Public Module TestSupport
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Private Const HiddenShared As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Static
     Private _dialogFailure As Exception
+    Private ReadOnly _dialogs As New List(Of Form)
 
     Public ReadOnly ConfigFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "ExampleVendor", "TRC", "trcconfig.cfg")
     Public ReadOnly TrcExe As String = GetType(TRC.frmMain).Assembly.Location
@@ -102,6 +103,7 @@ Public Module TestSupport
                                  Dim frm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                  If frm Is Nothing Then Return
                                  tmr.Dispose()
+                                 _dialogs.Add(frm)
                                  Try
                                      action(frm)
                                  Catch ex As Exception
@@ -112,8 +114,13 @@ Public Module TestSupport
         tmr.Start()
     End Sub
 
-    ''' <summary>Throws again the first failure of a dialog's steps.</summary>
+    ''' <summary>
+    ''' Disposes the dialogs met, as Mono fails to finalize a closed dialog that has an owner, and
+    ''' throws again the first failure of their steps.
+    ''' </summary>
     Public Sub ThrowDialogFailure()
+        _dialogs.ForEach(Sub(d) d.Dispose())
+        _dialogs.Clear()
         Dim failure As Exception = _dialogFailure
         _dialogFailure = Nothing
         If failure IsNot Nothing Then Throw New Exception("A dialog step failed", failure)
