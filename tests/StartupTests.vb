@@ -28,7 +28,7 @@ Public Class StartupTests
             Using second As Process = StartProcess("NOSPLASH", "MICRONS", "100", "100", "35", "100000")
                 Assert.True(second.WaitForExit(30000))
             End Using
-            Threading.Thread.Sleep(1000)
+            Threading.Thread.Sleep(2000)
             Assert.False(first.HasExited)
 
             ' Closed with the close box at the right of its title bar, as a user closes it.
