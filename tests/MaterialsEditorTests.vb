@@ -15,44 +15,9 @@ Public Class MaterialsEditorTests
         If Not _main.IsDisposed Then _main.Close()
     End Sub
 
-    ''' <summary>Opens the editor from the Tools menu, runs the steps in it, and closes it.</summary>
-    Private Sub InEditor(ByVal steps As Action(Of TRC.frmGridMaterials))
-        WhenOpen(Of TRC.frmGridMaterials)(Sub(grid)
-                                              steps(grid)
-                                              grid.Close()
-                                          End Sub)
-        MenuItem(_main, "MenuItem_EditMaterials").PerformClick()
-        ThrowDialogFailure()
-    End Sub
-
-    ''' <summary>Adds a material in the add dialog, stepping right through the pictures; returns the messages.</summary>
-    Public Shared Function AddMaterial(ByVal grid As TRC.frmGridMaterials, ByVal name As String, ByVal resistivity As String, ByVal rightSteps As Integer) As List(Of String)
-        Dim messages As New List(Of String)
-        WhenOpen(Of TRC.frmAddNewMaterial)(Sub(dialog)
-                                               Find(Of TextBox)(dialog, "txtMaterialName").Text = name
-                                               Find(Of TextBox)(dialog, "txtMaterialResistivity").Text = resistivity
-                                               For n As Integer = 1 To rightSteps
-                                                   Find(Of Button)(dialog, "btnRightArrow").PerformClick()
-                                               Next
-                                               Dim notesBefore As List(Of TRC.frmFadeMsgBox) = Application.OpenForms.OfType(Of TRC.frmFadeMsgBox)().ToList()
-                                               Using boxes As New MessageBoxes
-                                                   Find(Of Button)(dialog, "btnAdd").PerformClick()
-                                                   Application.DoEvents()
-                                                   messages.AddRange(boxes.Texts)
-                                               End Using
-                                               For Each note As TRC.frmFadeMsgBox In Application.OpenForms.OfType(Of TRC.frmFadeMsgBox)().Except(notesBefore).ToList()
-                                                   messages.Add(Find(Of Label)(note, "Label1").Text)
-                                                   Raise(Find(Of Label)(note, "Label1"), "OnClick", EventArgs.Empty)
-                                               Next
-                                               dialog.Close()
-                                           End Sub)
-        Find(Of Button)(grid, "Button_Add_Material").PerformClick()
-        Return messages
-    End Function
-
     <Fact>
     Public Sub Add_RefusesADuplicateNameAndABadResistivity_AndAddsANewMaterial()
-        InEditor(Sub(grid)
+        InEditor(_main, Sub(grid)
                      Assert.Equal({Text("_STR_MATERIAL_NAME_ALREADY_EXISTS")}, AddMaterial(grid, "COPPER", "1e-8", 0))
                      Assert.Equal({Text("_STR_RESISTIVITY_VALUE_INVALID")}, AddMaterial(grid, "Zinc", "5.9e-", 0))
                      Assert.Equal(8, Rows(grid).Count)
@@ -69,7 +34,7 @@ Public Class MaterialsEditorTests
     <Fact>
     Public Sub Edit_ChangesTheNameResistivityAndPictureOfAUserMaterial_AndOnlyTheResistivityOfADefault()
         Dim counts As New List(Of String)
-        InEditor(Sub(grid)
+        InEditor(_main, Sub(grid)
                      SelectRow(grid, "Brass")
                      WhenOpen(Of TRC.frmEditMaterial)(Sub(dialog)
                                                           counts.Add(Find(Of Label)(dialog, "lblImageCount").Text)
@@ -107,7 +72,7 @@ Public Class MaterialsEditorTests
 
     <Fact>
     Public Sub Delete_RefusesADefaultMaterial_AndRemovesAUserMaterial()
-        InEditor(Sub(grid)
+        InEditor(_main, Sub(grid)
                      SelectRow(grid, "Gold")
                      Using boxes As New MessageBoxes
                          Find(Of Button)(grid, "Button_Remove_Material").PerformClick()

@@ -144,6 +144,43 @@ Public Module TestSupport
         End Sub
     End Class
 
+    ''' <summary>Opens the editor from the Tools menu, runs the steps in it, and closes it.</summary>
+    Public Sub InEditor(ByVal main As TRC.frmMain, ByVal steps As Action(Of TRC.frmGridMaterials))
+        WhenOpen(Of TRC.frmGridMaterials)(Sub(grid)
+                                              steps(grid)
+                                              grid.Close()
+                                          End Sub)
+        MenuItem(main, "MenuItem_EditMaterials").PerformClick()
+        ThrowDialogFailure()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a material in the add dialog, stepping right through the pictures. Returns the message
+    ''' boxes and the fading note it showed, and ends the note.
+    ''' </summary>
+    Public Function AddMaterial(ByVal grid As TRC.frmGridMaterials, ByVal name As String, ByVal resistivity As String, ByVal rightSteps As Integer) As List(Of String)
+        Dim messages As New List(Of String)
+        WhenOpen(Of TRC.frmAddNewMaterial)(Sub(dialog)
+                                               Find(Of TextBox)(dialog, "txtMaterialName").Text = name
+                                               Find(Of TextBox)(dialog, "txtMaterialResistivity").Text = resistivity
+                                               For n As Integer = 1 To rightSteps
+                                                   Find(Of Button)(dialog, "btnRightArrow").PerformClick()
+                                               Next
+                                               Using boxes As New MessageBoxes
+                                                   Find(Of Button)(dialog, "btnAdd").PerformClick()
+                                                   Application.DoEvents()
+                                                   messages.AddRange(boxes.Texts)
+                                               End Using
+                                               For Each note As TRC.frmFadeMsgBox In Application.OpenForms.OfType(Of TRC.frmFadeMsgBox)().ToList()
+                                                   messages.Add(Find(Of Label)(note, "Label1").Text)
+                                                   Raise(Find(Of Label)(note, "Label1"), "OnClick", EventArgs.Empty)
+                                               Next
+                                               dialog.Close()
+                                           End Sub)
+        Find(Of Button)(grid, "Button_Add_Material").PerformClick()
+        Return messages
+    End Function
+
     ''' <summary>The grid's rows as name and resistivity.</summary>
     Public Function Rows(ByVal grid As TRC.frmGridMaterials) As List(Of String)
         Return Find(Of DataGridView)(grid, "DataGridView_Materials").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value) & " " & CSng(r.Cells(1).Value)).ToList()
