@@ -233,9 +233,9 @@ Public Class CTRC_Engine
         Return psngResistance * Current
     End Function
 
-    Public Sub SaveMaterialsData(ByVal pstrFileName As String)
+    Public Function SaveMaterialsData(ByVal pstrFileName As String) As Boolean
         ' The writer is created outside the Try, so a failure to open the file reaches the caller
-        ' rather than the message box.
+        ' rather than the message box. Returns False when the file could not be written.
         Dim _writer As XmlTextWriter = New XmlTextWriter(pstrFileName, Nothing)
         Try
             With _writer
@@ -249,11 +249,17 @@ Public Class CTRC_Engine
         Catch _ex As Exception
             MsgBox(_locStringResource.GetString("STR_CONFIG_FILE_NOT_SAVED"))
             If _writer IsNot Nothing Then
-                _writer.Flush()
-                _writer.Close()
+                ' On a full disk these fail again, or the writer is already closed.
+                Try
+                    _writer.Flush()
+                    _writer.Close()
+                Catch
+                End Try
             End If
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
 
     Public Sub WriteConfigContent(ByRef a_xmlwriter As XmlTextWriter)
         With a_xmlwriter
@@ -330,9 +336,10 @@ Public Class CTRC_Engine
 
     Public Sub ReadMaterialsData(ByVal pstrFileName As String)
         ' With no config, the defaults are written out, the list is emptied, and then the file
-        ' just written is read back, so the list is rebuilt from the file.
+        ' just written is read back, so the list is rebuilt from the file. If they could not be
+        ' written, the list keeps them and the file is not read.
         If File.Exists(pstrFileName) = False Then
-            SaveMaterialsData(pstrFileName)
+            If SaveMaterialsData(pstrFileName) = False Then Return
             _MaterialCollection.Clear()
         End If
         Dim xRead As XmlTextReader = New XmlTextReader(pstrFileName)
