@@ -36,6 +36,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Start_WithoutDimensions_KeepsTheSavedOnes()
+        _main.Close()
+        Dim main As TRC.frmMain = StartMain("NOSPLASH", "MILS")
+        Try
+            Assert.Equal("10.000000", Find(Of TextBox)(main, "txtW1").Text)
+            Assert.Equal("0.278402", Find(Of TextBox)(main, "txtResistanceResult").Text)
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Splash_IsShownBeforeTheMainWindow_AndClosesByItself()
         Dim splashSeen As Boolean
         _main.Close()
@@ -130,6 +142,14 @@ Public Class MainWindowTests
         Assert.Equal(w1, Box("txtW1").Text)
         Assert.Equal(resistance, Box("txtResistanceResult").Text)
         Assert.Equal(resistance, Box("txtVoltageDrop").Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheVoltageDrop_IsFromTheResistanceBeforeItIsRounded()
+        MenuItem(_main, "MenuItem_1_DecimalPlaces").PerformClick()
+        Enter(Box("txtCurrent"), "10")
+        Assert.Equal("0.3", Box("txtResistanceResult").Text)
+        Assert.Equal("2.8", Box("txtVoltageDrop").Text)
     End Sub
 
     <Fact>

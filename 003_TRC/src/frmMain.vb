@@ -54,6 +54,8 @@ Public Class frmMain
             ' validation would otherwise find the current field empty, reset it to 0 and show the
             ' invalid-parameter message.
             txtCurrent.Text = _trcEngine.Current
+            ' The saved units' ranges, so that showing the first material does not clamp its values.
+            SetTrackbar_Maximums()
 
             ' Selects index 1, so at least two materials must be loaded. Setting SelectedIndex
             ' raises SelectedIndexChanged, which displays that material and recalculates.
@@ -109,7 +111,7 @@ Public Class frmMain
     ''' <summary>
     ''' Arguments are positional. 0 is SPLASH or NOSPLASH; 1 is MILS, INCHES, MICRONS or
     ''' MILLIMETRES; 2 to 5 are W1, W2, T1 and length. Keywords are upper-cased before matching, and
-    ''' unmatched keywords are ignored. Arguments not supplied leave their strings empty.
+    ''' unmatched keywords are ignored. Dimensions not supplied keep the selected material's values.
     ''' </summary>
     Public Sub ProcessCommandLineArguments_Startup()
         ' Populate fields using command line arguments
@@ -181,6 +183,12 @@ Public Class frmMain
                 End If
 
             Next
+
+            ' Dimensions not supplied keep the values shown for the selected material.
+            If strW1 = "" Then strW1 = txtW1.Text
+            If strW2 = "" Then strW2 = txtW2.Text
+            If strT1 = "" Then strT1 = txtT1.Text
+            If strLL = "" Then strLL = txtLength.Text
 
             ' Step 2)
             strMaterial = ComboBox_Materials_Resistivity.SelectedItem.ToString
@@ -467,15 +475,16 @@ Public Class frmMain
         CalculateVoltageDrop()
     End Sub
     Private Sub CalculateVoltageDrop()
+        Dim intMaterialIndex As Integer
         Dim sngVoltageDrop As Single
         Dim strFormat As String
 
         If (ValidateParameterValues()) Then
-            StoreParameterValues_FromTextBoxes()
+            intMaterialIndex = StoreParameterValues_FromTextBoxes()
 
-            ' The engine is given the displayed resistance text, already rounded to the selected
-            ' number of decimal places, not sngResistance.
-            sngVoltageDrop = _trcEngine.CalculateVoltageDrop(txtResistanceResult.Text)
+            ' The engine is given the resistance itself, not the displayed text rounded to the
+            ' selected number of decimal places.
+            sngVoltageDrop = _trcEngine.CalculateVoltageDrop(_trcEngine.CalculateResistance(intMaterialIndex))
             strFormat = _trcEngine.GetNumberAccuracyFormat
 
             txtVoltageDrop.Text = Format(sngVoltageDrop, strFormat)
@@ -736,6 +745,7 @@ Public Class frmMain
         frm.StartPosition = FormStartPosition.CenterScreen
         frm.ShowInTaskbar = False
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -754,6 +764,7 @@ Public Class frmMain
 
         ' Draw URL
         e.Graphics.DrawString("www.examplecorp.example", fntR, Brushes.Black, URL_Point)
+        fntR.Dispose()
 
     End Sub
     ''' <summary>
@@ -1105,6 +1116,7 @@ Public Class frmMain
         frm.StartPosition = FormStartPosition.CenterParent
 
         frm.ShowDialog()
+        frm.Dispose()
 
         ' Get the index of the last selected material so that we can highlight it
         ' -----------------------------------------------------------------------
