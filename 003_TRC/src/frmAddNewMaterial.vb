@@ -91,7 +91,8 @@ Public Class frmAddNewMaterial
       e.Handled = TrapKey_Resistivity(CStr(AscW(e.KeyChar)))
    End Sub
    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-      If CheckMaterialNameAlreadyExists(txtMaterialName.Text.ToString) = False Then
+      ' An empty name is checked as the unknown-material name it becomes.
+      If CheckMaterialNameAlreadyExists(If(txtMaterialName.TextLength = 0, _locStringResource.GetString("_STR_MATERIAL_UNKNOWN"), txtMaterialName.Text.ToString)) = False Then
 
          If ValidateNameResistivityValue() = True Then
 
@@ -205,8 +206,8 @@ Public Class frmAddNewMaterial
          lBoolResistanceValueOK = False
       End If
 
-      ' This runs after the name check in btnAdd_Click, so an empty name passes that check and
-      ' only then becomes the localized unknown-material name.
+      ' This runs after the name check in btnAdd_Click, which checks an empty name as the
+      ' localized unknown-material name it becomes here.
       If txtMaterialName.TextLength = 0 Then txtMaterialName.Text = _locStringResource.GetString("_STR_MATERIAL_UNKNOWN")
 
 

@@ -144,6 +144,7 @@ Public Class frmGridMaterials
                 Dim EditMatForm As New frmEditMaterial(_trcEngineRef, id)
                 EditMatForm.StartPosition = FormStartPosition.CenterParent
                 EditMatForm.ShowDialog()
+                EditMatForm.Dispose()
                 Me.DataGridView_Materials.SuspendLayout()
                 Me.DataGridView_Materials.DataSource = Nothing
                 Me.DataGridView_Materials.DataSource = _trcEngineRef.MaterialCollection
