@@ -21,6 +21,8 @@ Public Class StartupTests
             Dim deadline As Date = Date.Now.AddSeconds(60)
             Do Until window IsNot Nothing OrElse Date.Now > deadline
                 Threading.Thread.Sleep(200)
+                ' For the same reason as in Xdotool, the program can lose its display as it starts.
+                If first.HasExited Then first = StartProcess("NOSPLASH", "MILS", "10", "10", "1.4", "6000")
                 window = Windows().Except(windowsBefore).FirstOrDefault()
             Loop
             Assert.NotNull(window)

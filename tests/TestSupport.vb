@@ -201,14 +201,21 @@ Public Module TestSupport
     End Sub
 
     Public Function StartProcess(ParamArray args() As String) As Process
+        ' Opens this process's own display first, while no other program opens or closes one (see Xdotool).
+        Application.DoEvents()
         Return Process.Start(New ProcessStartInfo("mono", """" & TrcExe & """ " & String.Join(" ", args)) With {.UseShellExecute = False})
     End Function
 
+    ''' <summary>Xvfb now and then refuses a connection opened while another one closes: xdotool tries again.</summary>
     Public Function Xdotool(ByVal args As String) As String
-        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim output As String = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return output.Trim()
-        End Using
+        For attempt As Integer = 1 To 5
+            Using p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                Dim output As String = p.StandardOutput.ReadToEnd()
+                Dim errors As String = p.StandardError.ReadToEnd()
+                p.WaitForExit()
+                If Not errors.Contains("Can't open display") Then Return output.Trim()
+            End Using
+        Next
+        Throw New InvalidOperationException("xdotool cannot open the display")
     End Function
 End Module
