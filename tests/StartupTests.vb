@@ -15,14 +15,15 @@ Public Class StartupTests
     <Fact>
     Public Sub ASecondStart_HandsItsArgumentsToTheRunningWindow_AndEnds()
         Dim windowsBefore As String() = Windows()
-        Dim first As Process = StartProcess("NOSPLASH", "MILS", "10", "10", "1.4", "6000")
+        Dim firstArgs As String() = {"NOSPLASH", "MILS", "10", "10", "1.4", "6000"}
+        Dim first As Process = StartProcess(firstArgs)
         Try
             Dim window As String = Nothing
             Dim deadline As Date = Date.Now.AddSeconds(60)
             Do Until window IsNot Nothing OrElse Date.Now > deadline
                 Threading.Thread.Sleep(200)
                 ' For the same reason as in Xdotool, the program can lose its display as it starts.
-                If first.HasExited Then first = StartProcess("NOSPLASH", "MILS", "10", "10", "1.4", "6000")
+                If first.HasExited Then first = StartProcess(firstArgs)
                 window = Windows().Except(windowsBefore).FirstOrDefault()
             Loop
             Assert.NotNull(window)
