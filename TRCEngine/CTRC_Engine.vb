@@ -92,21 +92,18 @@ Public Class CTRC_Engine
     End Sub
 
     Public Function DirectoryExists(ByVal FolderPath As String) As Boolean
-        Dim DirInfo As DirectoryInfo
-        DirInfo = New DirectoryInfo(FolderPath)
-
-        Return DirInfo.Exists
+        Return New DirectoryInfo(FolderPath).Exists
     End Function
     ''' <summary>
     ''' Errors are shown and not rethrown. An existing folder is not an error.
     ''' </summary>
-    Public Function CreateDirectory(ByVal FolderPath As String)
+    Public Sub CreateDirectory(ByVal FolderPath As String)
         Try
             Directory.CreateDirectory(FolderPath)
         Catch e As Exception
             MsgBox("Error creating directory" & e.Message)
         End Try
-    End Function
+    End Sub
 
     Private Shared Function GetApplicationPath() As String
         Return Path.GetDirectoryName(Assembly.GetEntryAssembly().Location)
@@ -194,32 +191,32 @@ Public Class CTRC_Engine
     End Function
     Public Function CalculateResistance(ByVal pintMaterialIndex As Integer) As Single
         Try
-            Dim pstrResistivity As Single = 0
-            Dim pstrArea As Single = 0
-            Dim pstrResistance As Single = 0
+            Dim sngResistivity As Single = 0
+            Dim sngArea As Single = 0
+            Dim sngResistance As Single = 0
             Select Case Units
                 Case eUNITS.Thou_Mils
                     'milli ohms / thou
-                    pstrResistivity = CSng(MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 39.37)
+                    sngResistivity = CSng(MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 39.37)
                 Case eUNITS.Inch
                     'milli ohms / inch
-                    pstrResistivity = CSng(MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 0.03937)
+                    sngResistivity = CSng(MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 0.03937)
                 Case eUNITS.Micron
                     'milli ohms / micron
-                    pstrResistivity = (MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 1000)
+                    sngResistivity = (MaterialCollection(pintMaterialIndex).Resistivity * 1000 * 1000)
                 Case eUNITS.Millimetre
                     'milli ohms / mm
-                    pstrResistivity = MaterialCollection(pintMaterialIndex).Resistivity * 1000
+                    sngResistivity = MaterialCollection(pintMaterialIndex).Resistivity * 1000
             End Select
             ' The cross-section is a trapezoid: the mean of the two widths times the thickness.
             ' For the copper default in thou, area = 0.5 x (6.6 + 7) x 1.4 = 9.52 and resistivity
             ' = 1.65e-8 x 39370 = 6.496e-4, so R = 6.496e-4 x 6000 / 9.52, about 0.409.
-            pstrArea = 0.5 * (MaterialCollection(pintMaterialIndex).W1 + MaterialCollection(pintMaterialIndex).W2) * MaterialCollection(pintMaterialIndex).T1
-            pstrResistance = pstrResistivity * MaterialCollection(pintMaterialIndex).Length / pstrArea
+            sngArea = 0.5 * (MaterialCollection(pintMaterialIndex).W1 + MaterialCollection(pintMaterialIndex).W2) * MaterialCollection(pintMaterialIndex).T1
+            sngResistance = sngResistivity * MaterialCollection(pintMaterialIndex).Length / sngArea
             ' Zero length over zero area gives NaN, which is reported as 0. A non-zero length over
             ' zero area gives Infinity, which is returned unchanged.
-            If Single.IsNaN(pstrResistance) Then pstrResistance = 0
-            Return pstrResistance
+            If Single.IsNaN(sngResistance) Then sngResistance = 0
+            Return sngResistance
         Catch _ex As Exception
             MsgBox("CalculateResistance() : " & _ex.TargetSite.ToString & _ex.Message)
             Return 0
@@ -229,7 +226,7 @@ Public Class CTRC_Engine
     ''' <summary>
     ''' Ohm's law: drop = resistance x Current. For example, 0.409 ohm at 1 A gives 0.409 V.
     ''' </summary>
-    Public Function CalculateVoltageDrop(ByVal psngResistance As Single)
+    Public Function CalculateVoltageDrop(ByVal psngResistance As Single) As Single
         Return psngResistance * Current
     End Function
 
@@ -293,7 +290,7 @@ Public Class CTRC_Engine
                 .WriteStartElement(MATERIAL_RECORD)
 
                 .WriteStartElement(MATERIAL_NAME)
-                .WriteValue(tmpMaterial.MaterialName.ToString)
+                .WriteValue(tmpMaterial.MaterialName)
                 .WriteFullEndElement()
 
                 .WriteStartElement(MATERIAL_RESISTIVITY)
@@ -324,7 +321,7 @@ Public Class CTRC_Engine
                 .WriteFullEndElement()
 
                 .WriteStartElement(MATERIAL_IMAGENAME)
-                .WriteValue(tmpMaterial.MaterialImageName.ToString)
+                .WriteValue(tmpMaterial.MaterialImageName)
                 .WriteFullEndElement()
                 .WriteFullEndElement()
             Next
@@ -353,13 +350,13 @@ Public Class CTRC_Engine
                 xRead.Close()
                 Dim errMsg As String = _locStringResource.GetString("STR_ERROR_READING_CONFIG_FILE")
                 MsgBox(errMsg)
-                Dim pstrHome As Object
-                pstrHome = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ExampleVendor\TRC\"
+                Dim strHome As String
+                strHome = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ExampleVendor\TRC\"
                 ' RenameFile fails if the target name exists, so an older backup is removed first.
                 ' Moving the unreadable file aside lets the next start find no config and write
                 ' fresh defaults.
-                If File.Exists(pstrHome & "trcconfig.cfg" & "_bak") Then File.Delete(pstrHome & "trcconfig.cfg" & "_bak")
-                My.Computer.FileSystem.RenameFile(pstrHome & "trcconfig.cfg", "trcconfig.cfg" & "_bak")
+                If File.Exists(strHome & "trcconfig.cfg" & "_bak") Then File.Delete(strHome & "trcconfig.cfg" & "_bak")
+                My.Computer.FileSystem.RenameFile(strHome & "trcconfig.cfg", "trcconfig.cfg" & "_bak")
             End If
         End Try
     End Sub
@@ -371,7 +368,6 @@ Public Class CTRC_Engine
         Dim pstrAccuracy As String
         Dim pstrParameterEntry As String
         Dim pstrLanguage As String
-        Dim pstrCurrAmps As Single
 
         ' Each setting is read by stepping to the text node after its start element. A value that
         ' matches no enum name leaves that setting as it was.
@@ -442,8 +438,7 @@ Public Class CTRC_Engine
                         End Select
                     Case "CURRENT"
                         xmlReader.Read()
-                        pstrCurrAmps = Convert.ToSingle(xmlReader.ReadContentAsDecimal)
-                        Current = pstrCurrAmps
+                        Current = Convert.ToSingle(xmlReader.ReadContentAsDecimal)
                     Case "MATERIALS_SECTION"
                         Me.ReadMaterials_Section(xmlReader)
                 End Select
@@ -454,27 +449,25 @@ Public Class CTRC_Engine
         xmlReader.Close()
     End Sub
     Private Sub ReadMaterials_Section(ByRef xmlReader As XmlTextReader)
-        Const CUR_RECORD As String = "MATERIAL"
         Dim l As Single
         Dim rho As Single
         Dim t1 As Single
         Dim W1 As Single
         Dim W2 As Single
-        Dim path_to_image As String
+        Dim strImageName As String
         Dim pMatName As String = ""
-        Dim pIsPCB_Default As Boolean = False
         Dim _eMaterialType As eMATERIALTYPE
-        Dim propertyinfo As String
+        Dim xmlElementName As String
         Dim pstrMatType As String
         Dim ImgBitmap As Bitmap
         Dim newMaterialItem As CMaterial
         While (xmlReader.Read())
             If xmlReader.NodeType <> XmlNodeType.EndElement Then
-                propertyinfo = xmlReader.Name
-                Select Case (propertyinfo)
+                xmlElementName = xmlReader.Name
+                Select Case (xmlElementName)
                     ' The record start element is matched only so it falls into no other case; its
                     ' fields are handled one by one below.
-                    Case CUR_RECORD
+                    Case MATERIAL_RECORD
                     Case MATERIAL_NAME
                         xmlReader.Read()
                         pMatName = xmlReader.ReadContentAsString
@@ -508,11 +501,11 @@ Public Class CTRC_Engine
                     ' previous record's value.
                     Case MATERIAL_IMAGENAME
                         xmlReader.Read()
-                        path_to_image = xmlReader.ReadContentAsString
+                        strImageName = xmlReader.ReadContentAsString
                         'attempt to load the image
                         'try find the image file name in our default images library
-                        ImgBitmap = Me.MaterialImages.GetImage_From_ImageName(path_to_image)
-                        newMaterialItem = New CMaterial(pMatName, rho, ImgBitmap, path_to_image, _eMaterialType, W1, W2, t1, l)
+                        ImgBitmap = Me.MaterialImages.GetImage_From_ImageName(strImageName)
+                        newMaterialItem = New CMaterial(pMatName, rho, ImgBitmap, strImageName, _eMaterialType, W1, W2, t1, l)
                         _tempMaterialColl.Add(newMaterialItem)
                         UpdateMaterialData(newMaterialItem)
                 End Select
