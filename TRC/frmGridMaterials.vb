@@ -1,7 +1,6 @@
 Imports System.Resources
 Imports System.Reflection
 Imports TRCEngine
-Imports TRCEngine.CMesh
 
 ''' <summary>
 ''' Lists the engine's materials and opens the add and edit dialogs; every change goes straight into
@@ -29,7 +28,7 @@ Public Class frmGridMaterials
         DataGridView_Materials.DataSource = _trcEngineRef.MaterialCollection
     End Sub
 
-    Private Sub frmEditMaterials_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGridMaterials_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
     End Sub
@@ -42,8 +41,7 @@ Public Class frmGridMaterials
         Edit_Material()
     End Sub
 
-    Private Sub DataGridView1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView_Materials.MouseDown
-        Dim celltext As String = ""
+    Private Sub DataGridView_Materials_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView_Materials.MouseDown
         If e.Button = MouseButtons.Right Then
             ' A right-click on a cell has to re-enable the menu, because an earlier click outside
             ' the cells may have disabled it.
@@ -55,8 +53,6 @@ Public Class frmGridMaterials
                 If Not Me.DataGridView_Materials.Rows(hti.RowIndex).Selected Then
                     Me.DataGridView_Materials.ClearSelection()
                     Me.DataGridView_Materials.Rows(hti.RowIndex).Selected = True
-                    Dim row_index As Integer = Me.DataGridView_Materials.SelectedRows(0).Index
-                    celltext = DataGridView_Materials.Rows(row_index).Cells(0).Value
                 End If
             Else
                 Me.DataGridView_Materials.ClearSelection()
@@ -69,8 +65,6 @@ Public Class frmGridMaterials
             Dim hti As DataGridView.HitTestInfo = sender.HitTest(e.X, e.Y)
             If hti.Type = DataGridViewHitTestType.Cell Then
                 If Me.DataGridView_Materials.RowCount = 0 Then Exit Sub
-                Dim row_index As Integer = hti.RowIndex
-                celltext = DataGridView_Materials.Rows(row_index).Cells(0).Value
             Else
                 Me.DataGridView_Materials.ClearSelection()
             End If
@@ -108,16 +102,14 @@ Public Class frmGridMaterials
         Dim id As Integer
         If DataGridView_Materials.SelectedRows.Count > 0 Then
             For i As Integer = 0 To DataGridView_Materials.SelectedRows.Count - 1
-                Dim row_index As Integer = DataGridView_Materials.SelectedRows(i).Index
-                Dim last_row As Integer = DataGridView_Materials.RowCount - 1
                 Dim Materialname As String = DataGridView_Materials.SelectedRows(i).Cells(0).Value
                 ' The row is matched by name, not by grid index, and -1 means no match.
                 id = _trcEngineRef.GetMaterialIndex_ByMaterialname(Materialname)
                 Exit For
             Next
             If id > -1 Then
-                ' Type 0 marks a built-in default material, which is never removed.
-                If _trcEngineRef.MaterialCollection.Item(id).Type = 0 Then
+                ' A built-in default material is never removed.
+                If _trcEngineRef.MaterialCollection.Item(id).Type = eMATERIALTYPE.DEFAULT_MATERIAL Then
                     MsgBox(_locStringResource.GetString("_STR_CANNOT_REMOVE_DEFAULT_MATERIALS"), MsgBoxStyle.Information)
                 Else
                     _trcEngineRef.MaterialCollection.RemoveAt(id)
@@ -134,8 +126,6 @@ Public Class frmGridMaterials
         Dim id As Integer
         If DataGridView_Materials.SelectedRows.Count > 0 Then
             For i As Integer = 0 To DataGridView_Materials.SelectedRows.Count - 1
-                Dim row_index As Integer = DataGridView_Materials.SelectedRows(i).Index
-                Dim last_row As Integer = DataGridView_Materials.RowCount - 1
                 Dim Materialname As String = DataGridView_Materials.SelectedRows(i).Cells(0).Value
                 id = _trcEngineRef.GetMaterialIndex_ByMaterialname(Materialname)
                 Exit For

@@ -33,9 +33,6 @@ Public Module mConstants
         LOCAL_CURRENT_MATERIAL
     End Enum
 
-    ''' <summary>
-    ''' DEFAULT_MATERIAL must stay 0: frmGridMaterials refuses to remove a material of type 0.
-    ''' </summary>
     Public Enum eMATERIALTYPE
         DEFAULT_MATERIAL = 0
         USER_DEFINED = 1
