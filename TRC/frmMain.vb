@@ -130,7 +130,6 @@ Public Class frmMain
             ' 5) calculate
 
             Dim strMaterial As String
-            Dim intMaterialIndex As Integer
 
             ' Step 0) + 1)
             For intParam = 0 To My.Application.CommandLineArgs.Count - 1
@@ -194,8 +193,6 @@ Public Class frmMain
             strMaterial = ComboBox_Materials_Resistivity.SelectedItem.ToString
 
             ' Step 3) + 4)
-            intMaterialIndex = _trcEngine.GetMaterialIndex_ByMaterialname(strMaterial)
-
             ' In global entry every material receives the same values. In local entry only the
             ' first material whose name matches the selected one does.
             For intMaterial As Integer = 0 To _trcEngine.MaterialCollection.Count - 1
@@ -208,7 +205,7 @@ Public Class frmMain
                 ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                     ' Save parameters from appropriate temporary memory to the current material field
                     '---------------------------------------------------------------------------------
-                    If strMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName.ToString Then
+                    If strMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName Then
                         _trcEngine.MaterialCollection(intMaterial).W1 = strW1
                         _trcEngine.MaterialCollection(intMaterial).W2 = strW2
                         _trcEngine.MaterialCollection(intMaterial).T1 = strT1
@@ -254,7 +251,6 @@ Public Class frmMain
         End Select
 
         strMaterial = ComboBox_Materials_Resistivity.SelectedItem.ToString
-        intMaterialIndex = _trcEngine.GetMaterialIndex_ByMaterialname(strMaterial)
 
         For intMaterialIndex = 0 To _trcEngine.MaterialCollection.Count - 1
             If _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.GLOBAL_ALL_MATERIALS Then
@@ -266,7 +262,7 @@ Public Class frmMain
             ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                 ' Save parameters from appropriate temporary memory to the current material field
                 '---------------------------------------------------------------------------------
-                If strMaterial = _trcEngine.MaterialCollection(intMaterialIndex).MaterialName.ToString Then
+                If strMaterial = _trcEngine.MaterialCollection(intMaterialIndex).MaterialName Then
                     _trcEngine.MaterialCollection(intMaterialIndex).W1 = pstrW1
                     _trcEngine.MaterialCollection(intMaterialIndex).W2 = pstrW2
                     _trcEngine.MaterialCollection(intMaterialIndex).T1 = pstrT1
@@ -352,7 +348,7 @@ Public Class frmMain
         ComboBox_Materials_Resistivity.Items.Clear()
 
         For material As Integer = 0 To _trcEngine.MaterialCollection.Count - 1
-            ComboBox_Materials_Resistivity.Items.Add(_trcEngine.MaterialCollection(material).MaterialName.ToString)
+            ComboBox_Materials_Resistivity.Items.Add(_trcEngine.MaterialCollection(material).MaterialName)
         Next material
 
         ComboBox_Materials_Resistivity.SelectedIndex = pintIndexHighlight
@@ -372,7 +368,7 @@ Public Class frmMain
             ' The first material whose name matches the selection is shown; later ones with the
             ' same name never are. Resistivity is shown in scientific notation, so 1.68E-08
             ' appears as "1.68E-08 Ωm".
-            If strSelectedMaterial = _trcEngine.MaterialCollection(material).MaterialName.ToString Then
+            If strSelectedMaterial = _trcEngine.MaterialCollection(material).MaterialName Then
                 ' Copy data from appropriate classes and display it
                 ' -------------------------------------------------
                 lblResistivity.Text = Format(_trcEngine.MaterialCollection(material).Resistivity, "0.####E-00") & " Ωm"
@@ -426,7 +422,7 @@ Public Class frmMain
             ElseIf _trcEngine.ParameterEntry = mConstants.ePARAM_ENTRY.LOCAL_CURRENT_MATERIAL Then
                 ' Save parameters from appropriate temporary memory to the current material field
                 '---------------------------------------------------------------------------------
-                If strSelectedMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName.ToString Then
+                If strSelectedMaterial = _trcEngine.MaterialCollection(intMaterial).MaterialName Then
                     _trcEngine.MaterialCollection(intMaterial).W1 = txtW1.Text
                     _trcEngine.MaterialCollection(intMaterial).W2 = txtW2.Text
                     _trcEngine.MaterialCollection(intMaterial).T1 = txtT1.Text
@@ -623,7 +619,7 @@ Public Class frmMain
     ''' negative values cannot be typed. Text pasted with Ctrl+V is not filtered here;
     ''' ValidateParameterValues later resets non-numeric text to 0.
     ''' </summary>
-    Private Function TrapKey(ByRef sender As Object, ByVal a_CharCode As String) As Boolean
+    Private Function TrapKey(ByRef sender As Object, ByVal a_CharCode As Integer) As Boolean
         ' Traps all inputs except numeric numbers and decimals point
         ' ----------------------------------------------------------
         Dim blnReturn As Boolean = False
@@ -758,12 +754,12 @@ Public Class frmMain
         ' --------------------------------------------------------------------
         Dim strMessage As String = "www.examplecorp.example"
         Dim fntR As Font = New Font("Arial", 12)
-        Dim strMeasure As SizeF = e.Graphics.MeasureString(strMessage, fntR)
+        Dim sizeMessage As SizeF = e.Graphics.MeasureString(strMessage, fntR)
         ' Places the text at the bottom-left: y = box height − measured text height.
-        Dim URL_Point As New PointF(0, PictureBox1.Height - strMeasure.Height)
+        Dim URL_Point As New PointF(0, PictureBox1.Height - sizeMessage.Height)
 
         ' Draw URL
-        e.Graphics.DrawString("www.examplecorp.example", fntR, Brushes.Black, URL_Point)
+        e.Graphics.DrawString(strMessage, fntR, Brushes.Black, URL_Point)
         fntR.Dispose()
 
     End Sub
@@ -978,7 +974,7 @@ Public Class frmMain
     ''' 400. Unknown names are ignored.
     ''' </summary>
     Private Sub UpdateTrackBar_Value(ByVal pstrTextBoxName As String)
-        Dim sngInUnitsMultiplier As Single = GetTick_Units_Multiplier()
+        Dim sngTickValue As Single = GetTick_Units_Multiplier()
         Dim intValue As Integer
         Dim sngData As Single
         Dim strFormat As String
@@ -991,13 +987,13 @@ Public Class frmMain
                 End If
 
                 sngData = txtW1.Text
-                intValue = CInt(sngData / sngInUnitsMultiplier)
+                intValue = CInt(sngData / sngTickValue)
 
                 If (intValue > TrackBar_LowerTraceWidth.Maximum) Then
                     intValue = TrackBar_LowerTraceWidth.Maximum
 
                     strFormat = _trcEngine.GetNumberAccuracyFormat
-                    txtW1.Text = Format(intValue * sngInUnitsMultiplier, strFormat)
+                    txtW1.Text = Format(intValue * sngTickValue, strFormat)
                 End If
 
                 TrackBar_LowerTraceWidth.Value = intValue
@@ -1008,13 +1004,13 @@ Public Class frmMain
                 End If
 
                 sngData = txtW2.Text
-                intValue = CInt(sngData / sngInUnitsMultiplier)
+                intValue = CInt(sngData / sngTickValue)
 
                 If (intValue > TrackBar_UpperTraceWidth.Maximum) Then
                     intValue = TrackBar_UpperTraceWidth.Maximum
 
                     strFormat = _trcEngine.GetNumberAccuracyFormat
-                    txtW2.Text = Format(intValue * sngInUnitsMultiplier, strFormat)
+                    txtW2.Text = Format(intValue * sngTickValue, strFormat)
                 End If
 
                 TrackBar_UpperTraceWidth.Value = intValue
@@ -1025,13 +1021,13 @@ Public Class frmMain
                 End If
 
                 sngData = txtT1.Text
-                intValue = CInt(sngData / sngInUnitsMultiplier)
+                intValue = CInt(sngData / sngTickValue)
 
                 If (intValue > TrackBar_TraceThickness.Maximum) Then
                     intValue = TrackBar_TraceThickness.Maximum
 
                     strFormat = _trcEngine.GetNumberAccuracyFormat
-                    txtT1.Text = Format(intValue * sngInUnitsMultiplier, strFormat)
+                    txtT1.Text = Format(intValue * sngTickValue, strFormat)
                 End If
 
                 TrackBar_TraceThickness.Value = intValue
@@ -1042,13 +1038,13 @@ Public Class frmMain
                 End If
 
                 sngData = txtLength.Text
-                intValue = CInt(sngData / sngInUnitsMultiplier)
+                intValue = CInt(sngData / sngTickValue)
 
                 If (intValue > TrackBar_LineLength.Maximum) Then
                     intValue = TrackBar_LineLength.Maximum
 
                     strFormat = _trcEngine.GetNumberAccuracyFormat
-                    txtLength.Text = Format(intValue * sngInUnitsMultiplier, strFormat)
+                    txtLength.Text = Format(intValue * sngTickValue, strFormat)
                 End If
 
                 TrackBar_LineLength.Value = intValue
