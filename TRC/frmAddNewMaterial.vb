@@ -62,7 +62,7 @@ Public Class frmAddNewMaterial
    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
       Me.Close()
    End Sub
-   Private Function TrapKey_Resistivity(ByVal a_CharCode As String) As Boolean
+   Private Function TrapKey_Resistivity(ByVal a_CharCode As Integer) As Boolean
       Dim lBoolTrapKey_Resistivity As Boolean = False
 
       ' trap valid characters ( numeric = [48 -- 57], backspace = 8, comma = 44, decimal point(period) = 46, ctrl+c = 3, E = 69, e = 101, minus = 45 )
@@ -86,13 +86,13 @@ Public Class frmAddNewMaterial
 
    End Function
    Private Sub txtMaterialResistivity_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMaterialResistivity.KeyPress
-      ' The key code is passed as text and compared with numbers in TrapKey_Resistivity; a True
-      ' result sets Handled, which drops the character before the box sees it.
-      e.Handled = TrapKey_Resistivity(CStr(AscW(e.KeyChar)))
+      ' A True result from TrapKey_Resistivity sets Handled, which drops the character before the
+      ' box sees it.
+      e.Handled = TrapKey_Resistivity(AscW(e.KeyChar))
    End Sub
    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
       ' An empty name is checked as the unknown-material name it becomes.
-      If CheckMaterialNameAlreadyExists(If(txtMaterialName.TextLength = 0, _locStringResource.GetString("_STR_MATERIAL_UNKNOWN"), txtMaterialName.Text.ToString)) = False Then
+      If CheckMaterialNameAlreadyExists(If(txtMaterialName.TextLength = 0, _locStringResource.GetString("_STR_MATERIAL_UNKNOWN"), txtMaterialName.Text)) = False Then
 
          If ValidateNameResistivityValue() = True Then
 
@@ -142,7 +142,7 @@ Public Class frmAddNewMaterial
 
             ' The resistivity text has already passed IsNumeric. CType converts it by the current
             ' culture, so "1.7e-8" becomes 1.7E-08.
-            loNewMaterial = New TRCEngine.CMaterial(txtMaterialName.Text.ToString, CType(txtMaterialResistivity.Text.ToString, Single), loBmp, lstrImageFileName, TRCEngine.mConstants.eMATERIALTYPE.USER_DEFINED, 0, 0, 0, 0)
+            loNewMaterial = New TRCEngine.CMaterial(txtMaterialName.Text, CType(txtMaterialResistivity.Text, Single), loBmp, lstrImageFileName, TRCEngine.mConstants.eMATERIALTYPE.USER_DEFINED, 0, 0, 0, 0)
             ' The material goes straight into the engine's own collection, so it takes effect on
             ' Add, not when the dialog closes.
             _trcEngineRef.MaterialCollection.Add(loNewMaterial)
@@ -199,11 +199,11 @@ Public Class frmAddNewMaterial
       Return lBoolCheckMaterialNameAlreadyExists
    End Function
    Private Function ValidateNameResistivityValue() As Boolean
-      Dim lBoolResistanceValueOK As Boolean = True
+      Dim lBoolResistivityValueOK As Boolean = True
 
       ' if resistivity is not numeric
       If Not IsNumeric(txtMaterialResistivity.Text) Then
-         lBoolResistanceValueOK = False
+         lBoolResistivityValueOK = False
       End If
 
       ' This runs after the name check in btnAdd_Click, which checks an empty name as the
@@ -211,7 +211,7 @@ Public Class frmAddNewMaterial
       If txtMaterialName.TextLength = 0 Then txtMaterialName.Text = _locStringResource.GetString("_STR_MATERIAL_UNKNOWN")
 
 
-      Return lBoolResistanceValueOK
+      Return lBoolResistivityValueOK
    End Function
    'end methods-----------------------------------------------------------------------------------------
 

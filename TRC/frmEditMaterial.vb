@@ -70,7 +70,7 @@ Public Class frmEditMaterial
             Me.txtMaterialName.Enabled = True
             ' The stored image name must resolve to 0 to 10, because DisplayImage indexes the
             ' picture list directly.
-            Me._intCurrentImageIndex = Me._trcEngineRef.MaterialImages.GetGenericImageIndex_From_ImageName(Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImageName.ToString)
+            Me._intCurrentImageIndex = Me._trcEngineRef.MaterialImages.GetGenericImageIndex_From_ImageName(Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImageName)
         End If
 
         Me.DisplayImage()
@@ -99,21 +99,20 @@ Public Class frmEditMaterial
 
     ''' <summary>
     ''' Returns True when the key should be discarded. Digits 48 to 57, backspace 8, comma 44,
-    ''' period 46, Ctrl+C 3, E/e 69/101 and minus 45 pass. This allows input such as "-1,5e-8". The
-    ''' code arrives as a numeric string; CDbl throws on anything else.
+    ''' period 46, Ctrl+C 3, E/e 69/101 and minus 45 pass. This allows input such as "-1,5e-8".
     ''' </summary>
-    Private Function TrapKey_Resistivity(ByVal a_CharCode As String) As Boolean
+    Private Function TrapKey_Resistivity(ByVal a_CharCode As Integer) As Boolean
         Dim blnRetVal As Boolean = False
 
 
-        If (CDbl(a_CharCode) >= 48 And CDbl(a_CharCode) <= 57) OrElse CDbl(a_CharCode) = 8 OrElse CDbl(a_CharCode) = 44 _
-            OrElse CDbl(a_CharCode) = 46 OrElse CDbl(a_CharCode) = 3 OrElse CDbl(a_CharCode) = 69 OrElse CDbl(a_CharCode) = 101 OrElse CDbl(a_CharCode) = 45 Then
+        If (a_CharCode >= 48 And a_CharCode <= 57) OrElse a_CharCode = 8 OrElse a_CharCode = 44 _
+            OrElse a_CharCode = 46 OrElse a_CharCode = 3 OrElse a_CharCode = 69 OrElse a_CharCode = 101 OrElse a_CharCode = 45 Then
 
             blnRetVal = False
 
         Else
             'Filter Enter key
-            If CDbl(a_CharCode) = 13 Then
+            If a_CharCode = 13 Then
                 blnRetVal = False
             Else
                 blnRetVal = True
@@ -127,7 +126,7 @@ Public Class frmEditMaterial
     End Function
 
     Private Sub txtMaterialResistivity_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMaterialResistivity.KeyPress
-        e.Handled = Me.TrapKey_Resistivity(CStr(AscW(e.KeyChar)))
+        e.Handled = Me.TrapKey_Resistivity(AscW(e.KeyChar))
     End Sub
 
     ''' <summary>
@@ -155,40 +154,40 @@ Public Class frmEditMaterial
         If Me.ValidateNameResistivityValue Then
             ' Resistivity is saved for every material type. It is stored as Single, so only about
             ' seven significant digits survive.
-            Me._trcEngineRef.MaterialCollection(Me._intMaterialIndex).Resistivity = CSng(Me.txtMaterialResistivity.Text.ToString)
+            Me._trcEngineRef.MaterialCollection(Me._intMaterialIndex).Resistivity = CSng(Me.txtMaterialResistivity.Text)
             ' Only generic materials get their name and picture written back.
             If Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).Type = eMATERIALTYPE.USER_DEFINED Then
                 Me._trcEngineRef.MaterialCollection(Me._intMaterialIndex).MaterialName = Me.txtMaterialName.Text
-                Dim a_imgMaterialImage As Bitmap = Nothing
+                Dim bmpMaterialImage As Bitmap = Nothing
 
                 ' Maps indexes 0 to 10 onto Generic01 to Generic11.
                 Select Case Me._intCurrentImageIndex
                     Case 0
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic01
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic01
                     Case 1
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic02
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic02
                     Case 2
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic03
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic03
                     Case 3
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic04
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic04
                     Case 4
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic05
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic05
                     Case 5
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic06
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic06
                     Case 6
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic07
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic07
                     Case 7
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic08
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic08
                     Case 8
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic09
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic09
                     Case 9
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic10
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic10
                     Case 10
-                        a_imgMaterialImage = Me._trcEngineRef.MaterialImages.Generic11
+                        bmpMaterialImage = Me._trcEngineRef.MaterialImages.Generic11
 
                 End Select
 
-                Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImage = a_imgMaterialImage
+                Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImage = bmpMaterialImage
                 Me._trcEngineRef.MaterialCollection.Item(Me._intMaterialIndex).MaterialImageName = "generic" & (Me._intCurrentImageIndex + 1).ToString("00") & ".png"
             End If
 
