@@ -5,7 +5,7 @@ Public Class frmAbout
 #Region " Member Variables "
     Private _strApplicationTitle As String
     Private _strApplicationVersion As String
-    Private _strExectutablePath As String
+    Private _strExecutablePath As String
     Private _strDOTNET_Version As String
 #End Region
 
@@ -30,7 +30,7 @@ Public Class frmAbout
         End If
 
         _strApplicationVersion = My.Application.Info.Version.Major & "." & MinorVersion & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision
-        _strExectutablePath = GetFileName_And_Ext_Only(System.Windows.Forms.Application.ExecutablePath.ToString)
+        _strExecutablePath = GetFileName_And_Ext_Only(System.Windows.Forms.Application.ExecutablePath)
         ' This is the CLR version, not the framework release, so .NET Framework 4.5 still shows a
         ' 4.0 number.
         _strDOTNET_Version = System.Environment.Version.ToString()
@@ -38,7 +38,7 @@ Public Class frmAbout
         'Add these continuation after we add exe attributes
         Me.lblProductName.Text &= ": " & _strApplicationTitle
         Me.lbProductVersion.Text &= ": " & _strApplicationVersion
-        Me.lblExecutablePath.Text &= ": " & _strExectutablePath
+        Me.lblExecutablePath.Text &= ": " & _strExecutablePath
         Me.lblCopyright.Text = My.Application.Info.Copyright & " "
         Me.lblDotNetFramework.Text &= ": " & _strDOTNET_Version
 
